@@ -1,0 +1,110 @@
+Module GeneralModule
+
+    Public ReadOnly patchConfigFile As String = IO.Path.Combine(SamHistoryWiper.Repository, "lpatch.pch")
+    Public Function getExecutable(ByVal ProcessValue As String) As String
+        Dim tmp As String = ProcessValue
+        If tmp.StartsWith("""") Then
+            tmp = tmp.Trim(""""c)
+        End If
+
+        Dim x As Integer = Len(tmp)
+        Dim i As Integer
+        Dim pid As Integer
+        i = tmp.LastIndexOf("\")
+
+        ' A '/' marks the first switch; cutting at pid-1 also drops the space before it, e.g.
+        ' "C:\app.exe /s" becomes "C:\app.exe".
+        pid = tmp.LastIndexOf("/")
+        Try
+            If pid > 1 Then
+                tmp = tmp.Substring(0, pid - 1)
+            Else
+                ' Without a switch, keep up to the end of the extension, e.g. "notepad.exe a.txt"
+                ' becomes "notepad.exe".
+                pid = getExtensionIndex(tmp)
+                If pid > 0 Then
+                    tmp = tmp.Substring(0, pid + 4)
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+        tmp = tmp.Trim(""""c)
+        Dim tm As String = ""
+        ' Only a drive-letter path such as "C:\..." is returned as is; anything else is searched
+        ' for.
+        If Not (Mid(tmp, 2, 2) = ":\") Then
+
+            tm = getFullfilePath(tmp)
+            Return tm
+        End If
+        Return tmp
+    End Function
+
+
+    ''' <summary>
+    ''' The extensions are checked in this fixed order, and the first one found wins. The match is
+    ''' case-sensitive. Returns -1 if none matches.
+    ''' </summary>
+    Public Function getExtensionIndex(ByVal filename As String) As Integer
+        Dim i As Integer = -1
+        i = filename.LastIndexOf(".exe")
+        If i > -1 Then
+            Return i
+        End If
+        i = filename.LastIndexOf(".com")
+        If i > -1 Then
+            Return i
+        End If
+
+        i = filename.LastIndexOf(".bat")
+        If i > -1 Then
+            Return i
+        End If
+
+        i = filename.LastIndexOf(".cmd")
+        If i > -1 Then
+            Return i
+        End If
+        i = filename.LastIndexOf(".dll")
+        If i > -1 Then
+            Return i
+        End If
+
+        i = filename.LastIndexOf(".vbs")
+        If i > -1 Then
+            Return i
+        End If
+
+        Return i
+
+    End Function
+
+    ''' <summary>
+    ''' Searched in order: system folder, then windir, then Temp. If the file is not found, the
+    ''' input comes back unchanged.
+    ''' </summary>
+    Public Function getFullfilePath(ByVal fl As String) As String
+        Dim tmp As String
+
+        tmp = IO.Path.Combine(System.Environment.GetFolderPath(Environment.SpecialFolder.System), fl)
+
+        If IO.File.Exists(tmp) Then
+            Return tmp
+        End If
+
+        tmp = IO.Path.Combine(System.Environment.GetEnvironmentVariable("windir"), fl)
+        If IO.File.Exists(tmp) Then
+            Return tmp
+        End If
+
+        tmp = IO.Path.Combine(System.Environment.GetEnvironmentVariable("Temp"), fl)
+        If IO.File.Exists(tmp) Then
+            Return tmp
+        End If
+
+        Return fl
+
+    End Function
+
+End Module
