@@ -2,7 +2,7 @@
 
 Imports System.IO
 
-Imports com.alsarix.toolbox.teldaFen
+Imports com.alsarix.toolbox.samToolBox
 
 Imports clsDatabaseManager
 Imports alsarix.CleanUpLibrary
@@ -170,6 +170,9 @@ Namespace CleanUpLibrary
         End Function
 
         Public Sub deleteCookies()
+            If File.Exists(Path.Combine(baseDir, "Cookies")) Then
+                Me.deleteFile(Path.Combine(baseDir, "Cookies"))
+            End If
         End Sub
         Public Overrides Sub clear()
 

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports ConfigLibrary.com.alsarix.library
-Imports com.alsarix.toolbox.teldaFen
+Imports com.alsarix.toolbox.samToolBox
 
 Namespace CleanUpLibrary
     ''' <summary>

@@ -182,10 +182,10 @@ Public Class clsWiperRealPlayer
     Public Overrides Sub clearCache()
         ' Paths left empty by initializedVars are skipped.
         If tempPath <> "" Then
-            cleanDirectory(tempPath, False)
+            cleanDirectory(tempPath, "*.*", False)
         End If
         If dataCache <> "" Then
-            cleanDirectory(dataCache, False)
+            cleanDirectory(dataCache, "*.*", False)
         End If
     End Sub
 
@@ -616,12 +616,14 @@ Public Class clsFireFoxWiper
                 End Try
                 If Not IsNothing(reader) Then
                     Dim item As CookieItemStruct
+                    cookies = New List(Of CookieItemStruct)
                     Do While reader.Read
                         item = Nothing
                         item.ID = CType(reader.GetValue(0), String)
                         item.Name = CType(reader.GetValue(1), String)
                         item.value = CType(reader.GetValue(2), String)
                         item.Host = CType(reader.GetValue(3), String)
+                        cookies.Add(item)
                     Loop
                 End If
 

@@ -535,10 +535,10 @@ Namespace CleanUpLibrary
             Dim RDPFilename As String = ""
             Dim FolderCache As String = ""
             ' getRDPInfo fills its first argument with the file list and its second with the
-            ' folder. FolderCache therefore holds the pattern and RDPFilename the path, which is
-            ' the dirname, pattern order getDirSize expects.
+            ' folder. FolderCache therefore holds the extension and RDPFilename the path; the
+            ' pattern is "*" and the extension, as cleanRDP builds it.
             Me.getRDPInfo(FolderCache, RDPFilename)
-            Return getDirSize(RDPFilename, FolderCache, False, "")
+            Return getDirSize(RDPFilename, "*" & FolderCache, False, "")
 
         End Function
         Public Sub getRDPInfo(ByRef filex As String, ByRef sFolder As String)
@@ -1017,10 +1017,11 @@ Namespace CleanUpLibrary
             If File.Exists(dmpPath) Then
                 Try
                     Dim infoDump As FileInfo = New FileInfo(dmpPath)
+                    Dim dumpSize As Long = infoDump.Length
 
                     Try
                         File.Delete(dmpPath)
-                        RaiseEvent fileCleanedSuccessfully(dmpPath, infoDump.Length)
+                        RaiseEvent fileCleanedSuccessfully(dmpPath, dumpSize)
                     Catch exp1 As Exception
                         RaiseEvent fileCleanError(dmpPath, exp1.ToString)
                         logDebug.WriteLine(exp1.ToString)
