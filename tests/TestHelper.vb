@@ -85,3 +85,27 @@ Public Module TestUI
         root.DeleteSubKeyTree(key, False)
     End Sub
 End Module
+
+''' <summary>
+''' Answers the message boxes that open while it lives, recording their captions.
+''' </summary>
+Public Class MessageBoxes
+    Implements IDisposable
+
+    Public ReadOnly Captions As New List(Of String)
+    Public Answer As DialogResult = DialogResult.OK
+    Private WithEvents closer As New Timer With {.Interval = 50, .Enabled = True}
+
+    Private Sub closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles closer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
+                Captions.Add(f.Text)
+                f.DialogResult = Answer
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        closer.Dispose()
+    End Sub
+End Class

@@ -87,6 +87,7 @@ Public Class CookieManager
     End Sub
     Public Sub populateCookies()
         Dim cleaner As New clsWiper
+        cleaner.setLog(SamHistoryWiper.logDebug)
         Try
             ' The list is cleared before the update starts. EndUpdate is repeated in the Catch so
             ' the list always resumes drawing.

@@ -5,7 +5,7 @@ Imports System.Windows
 Public Class FormPrivacyReport
     Inherits System.Windows.Forms.form
 
-    Dim logDebug As com.alsarix.toolbox.samToolBox.clsLog
+    Dim logDebug As Global.com.alsarix.toolbox.samToolBox.clsLog
 
     ''' <summary>
     ''' This constructor leaves logDebug unset, so setLog must be called before any path that logs.
@@ -19,7 +19,7 @@ Public Class FormPrivacyReport
 
     End Sub
 
-    Public Sub New(ByVal log As com.alsarix.toolbox.samToolBox.clsLog)
+    Public Sub New(ByVal log As Global.com.alsarix.toolbox.samToolBox.clsLog)
 
         MyBase.New()
 
@@ -35,7 +35,7 @@ Public Class FormPrivacyReport
 
     End Sub
 
-    Public Sub setLog(ByVal log As com.alsarix.toolbox.samToolBox.clsLog)
+    Public Sub setLog(ByVal log As Global.com.alsarix.toolbox.samToolBox.clsLog)
         logDebug = log
     End Sub
 

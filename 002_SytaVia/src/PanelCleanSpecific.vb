@@ -1,4 +1,3 @@
-Imports SytaVia.Ievent
 Public Class ctlCleanUpSpecific
     Inherits System.Windows.Forms.UserControl
     Implements Ievent
@@ -31,6 +30,7 @@ Public Class ctlCleanUpSpecific
         PaneCaption1.Text = BrowserID + " Clean Specific"
 
         LabMsg.Text = "This feature gives you more control over the specific browser area to clean."
+        theButton = butControl
         If Not IsNothing(butControl) Then
             Try
                 PictureBox1.Image = butControl.Image

@@ -510,7 +510,7 @@ Partial Public Class WinStartupManager
         ctlWSMListView.ContextMenu = mnContext
     End Sub
 
-    Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlWSMListView.SelectedIndexChanged
         ' For the selected item, try to extract info from .exe if any
 
         Dim appName As String = ""

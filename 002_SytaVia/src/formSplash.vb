@@ -160,8 +160,7 @@ Public Class formSplash
     End Sub
 
     Private Sub butPurchase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButEStore.Click
-        Dim ret As String = ""
-        ' DO esellerate purchase
+        ' DO esellerate purchase; doPurchase acts on its result
 
         Timer1.Enabled = False
 
@@ -175,16 +174,6 @@ Public Class formSplash
         Catch ex As Exception
             logDebug.WriteLine(ex.ToString)
         End Try
-
-        Select Case ret
-            Case -3
-                'the error is due at loading ESELLERATE so re-download the patch
-                'and try again, we will do this only once, so let's set a flag
-            Case 0
-                Me.Visible = False
-            Case Else
-
-        End Select
 
     End Sub
 

@@ -581,4 +581,37 @@ Namespace com.alsarix.web
         End Property
     End Class
     
+    '''<remarks/>
+    Public Delegate Sub getServerTimeCompletedEventHandler(ByVal sender As Object, ByVal e As getServerTimeCompletedEventArgs)
+    
+    '''<remarks/>
+    Public Delegate Sub validateSNCompletedEventHandler(ByVal sender As Object, ByVal e As validateSNCompletedEventArgs)
+    
+    '''<remarks/>
+    Public Delegate Sub sendMailCompletedEventHandler(ByVal sender As Object, ByVal e As sendMailCompletedEventArgs)
+    
+    '''<remarks/>
+    Public Delegate Sub sendSMTPMailCompletedEventHandler(ByVal sender As Object, ByVal e As sendSMTPMailCompletedEventArgs)
+    
+    '''<remarks/>
+    Public Delegate Sub getSNStatusCompletedEventHandler(ByVal sender As Object, ByVal e As getSNStatusCompletedEventArgs)
+    
+    '''<remarks/>
+    Public Delegate Sub validateSNESCompletedEventHandler(ByVal sender As Object, ByVal e As validateSNESCompletedEventArgs)
+    
+    '''<remarks/>
+    Public Delegate Sub ValidateActionEsCompletedEventHandler(ByVal sender As Object, ByVal e As ValidateActionEsCompletedEventArgs)
+    
+    '''<remarks/>
+    Public Delegate Sub activationExistCompletedEventHandler(ByVal sender As Object, ByVal e As activationExistCompletedEventArgs)
+    
+    '''<remarks/>
+    Public Delegate Sub getConfigCompletedEventHandler(ByVal sender As Object, ByVal e As getConfigCompletedEventArgs)
+    
+    '''<remarks/>
+    Public Delegate Sub RunOdbcTransactionCompletedEventHandler(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+    
+    '''<remarks/>
+    Public Delegate Sub RunOleDBTransactionCompletedEventHandler(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+    
 End Namespace
