@@ -23,10 +23,6 @@ Public Class ScreenTests
         sb.Dispose()
     End Sub
 
-    Private Shared Sub ClickToolBar(ByVal bar As ToolBar, ByVal button As ToolBarButton)
-        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(bar, {New ToolBarButtonClickEventArgs(button)})
-    End Sub
-
     Private Shared Function Hosted(ByVal c As Control) As Form
         Dim f As New Form
         f.Controls.Add(c)

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Microsoft.Win32
 Imports com.alsarix.toolbox
 
@@ -85,9 +84,8 @@ Public Class ToolboxTests
             Dim closings = 0
             AddHandler panel.Closing, Sub(s, o) closings += 1
             Dim bar = Find(Of ToolBar)(panel, "ToolBarBase")
-            Dim onButtonClick = GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic)
-            onButtonClick.Invoke(bar, {New ToolBarButtonClickEventArgs(bar.Buttons(0))})
-            onButtonClick.Invoke(bar, {New ToolBarButtonClickEventArgs(New ToolBarButton With {.Tag = "Other"})})
+            ClickToolBar(bar, bar.Buttons(0))
+            ClickToolBar(bar, New ToolBarButton With {.Tag = "Other"})
             Assert.Equal(1, closings)
         End Using
     End Sub

@@ -6,7 +6,12 @@ Imports Microsoft.Win32
 ''' The program's main module: its data folder, debug log, licence state and start.
 ''' </summary>
 Public Module SamHistoryWiper
-    Public ReadOnly Repository As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "SytaVia")
+    ''' <summary>The program's data folder under the user's application data.</summary>
+    Public ReadOnly Property Repository() As String
+        Get
+            Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "SytaVia")
+        End Get
+    End Property
     Public logDebug As Global.com.alsarix.toolbox.samToolBox.clsLog
     Public ReadOnly productName As String = "Easy SpaceGuard"
     Public ReadOnly store As String = "http://store.example"
@@ -140,10 +145,22 @@ Public Module SamHistoryWiper
         Return Nothing
     End Function
 
+    ''' <summary>The trial splash, its countdown running, until the user or the countdown closes it.</summary>
+    Public Sub showSplash()
+        Using splash As New formSplash(productName & " is running in evaluation mode." & vbCrLf &
+                                       "Purchase a license, or activate the serial number of your order, to keep using all of its features.",
+                                       PublisherKey, activationID, productRef, store)
+            splash.Timer1.Enabled = True
+            splash.ShowDialog()
+        End Using
+    End Sub
+
     Public Sub Main()
         Directory.CreateDirectory(Repository)
         logDebug = New Global.com.alsarix.toolbox.samToolBox.clsLog(Path.Combine(Repository, "debug.log"))
+        isLockDownStarted()
         Application.EnableVisualStyles()
-        Application.Run(New formSplash(getTrialMessage(), PublisherKey, activationID, productRef, store))
+        If TrialMode Then showSplash()
+        Application.Run(New FormMain)
     End Sub
 End Module
