@@ -1,0 +1,20 @@
+' Starts one of the server stand-ins from the command line:
+'   mono stubs.exe vendor-service PORT OUTBOX-FILE
+Namespace StubServers
+
+    Module Program
+        Function Main(ByVal args() As String) As Integer
+            If args.Length = 3 AndAlso args(0) = "vendor-service" Then
+                Dim server As New VendorService(CInt(args(1)), args(2))
+                server.Start()
+                Console.WriteLine("vendor service stand-in on 127.0.0.1:" & server.Port)
+            Else
+                Console.Error.WriteLine("usage: stubs.exe vendor-service PORT OUTBOX-FILE")
+                Return 2
+            End If
+            Threading.Thread.Sleep(Threading.Timeout.Infinite)
+            Return 0
+        End Function
+    End Module
+
+End Namespace
