@@ -3,7 +3,6 @@
 ' database file (Mono.Data.Sqlite) inside the transaction the client begins, commits or rolls
 ' back. A failing statement comes back as a SQL error. Batches run as statements: no result sets.
 Imports System.IO
-Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
 Imports System.Threading
@@ -12,107 +11,78 @@ Imports Mono.Data.Sqlite
 Namespace StubServers
 
     Public Class SqlServer
+        Inherits LoopbackServer
+
         ' TDS packet types and tokens used here.
         Private Const SqlBatch As Byte = 1, Login7 As Byte = 16, PreLogin As Byte = 18, TransactionManager As Byte = 14, Reply As Byte = 4
         Private Const EnvChangeToken As Byte = &HE3, LoginAckToken As Byte = &HAD, DoneToken As Byte = &HFD, ErrorToken As Byte = &HAA
         Private Const DoneCount As UShort = &H10, DoneError As UShort = &H2
         Private Const BeginTransaction As UShort = 5, CommitTransaction As UShort = 7, RollbackTransaction As UShort = 8
 
-        Private ReadOnly listener As TcpListener
         Private ReadOnly database As String
         Private nextTransaction As Long = 0
 
         Public Sub New(ByVal port As Integer, ByVal databaseFile As String)
-            listener = New TcpListener(IPAddress.Loopback, port)
+            MyBase.New(port)
             database = databaseFile
         End Sub
 
-        Public ReadOnly Property Port() As Integer
-            Get
-                Return CType(listener.LocalEndpoint, IPEndPoint).Port
-            End Get
-        End Property
-
-        Public Sub Start()
-            listener.Start()
-            Dim t As New Thread(AddressOf acceptLoop) With {.IsBackground = True}
-            t.Start()
-        End Sub
-
-        Public Sub [Stop]()
-            listener.Stop()
-        End Sub
-
-        Private Sub acceptLoop()
-            Try
-                Do
-                    Dim client As TcpClient = listener.AcceptTcpClient()
-                    Dim t As New Thread(Sub() serve(client)) With {.IsBackground = True}
-                    t.Start()
-                Loop
-            Catch ex As SocketException
-            Catch ex As ObjectDisposedException
-            End Try
-        End Sub
-
         ''' <summary>One client connection: its own SQLite connection and open transaction.</summary>
-        Private Sub serve(ByVal client As TcpClient)
-            Using client
-                Using db As New SqliteConnection("Data Source=" & database & ";Version=3;")
-                    db.Open()
-                    Dim tx As SqliteTransaction = Nothing
-                    Dim txId As Long = 0
-                    Dim s As NetworkStream = client.GetStream()
-                    Try
-                        Do
-                            Dim type As Byte
-                            Dim payload As Byte() = readMessage(s, type)
-                            If payload Is Nothing Then Exit Do
-                            Dim answer As New MemoryStream
-                            Select Case type
-                                Case PreLogin
-                                    writePreLogin(answer)
-                                Case Login7
-                                    writeLoginAck(answer)
-                                Case TransactionManager
-                                    Dim pos As Integer = BitConverter.ToInt32(payload, 0)
-                                    Select Case BitConverter.ToUInt16(payload, pos)
-                                        Case BeginTransaction
-                                            tx = db.BeginTransaction()
-                                            txId = Interlocked.Increment(nextTransaction)
-                                            writeEnvChange(answer, 8, BitConverter.GetBytes(txId), New Byte() {})
-                                        Case CommitTransaction
-                                            tx.Commit()
-                                            tx = Nothing
-                                            writeEnvChange(answer, 9, New Byte() {}, BitConverter.GetBytes(txId))
-                                        Case RollbackTransaction
-                                            tx.Rollback()
-                                            tx = Nothing
-                                            writeEnvChange(answer, 10, New Byte() {}, BitConverter.GetBytes(txId))
-                                    End Select
-                                    writeDone(answer, 0, 0)
-                                Case SqlBatch
-                                    Dim pos As Integer = BitConverter.ToInt32(payload, 0)
-                                    Dim sql As String = Encoding.Unicode.GetString(payload, pos, payload.Length - pos)
-                                    Try
-                                        Using cmd As New SqliteCommand(sql, db, tx)
-                                            writeDone(answer, DoneCount, cmd.ExecuteNonQuery())
-                                        End Using
-                                    Catch ex As SqliteException
-                                        writeError(answer, ex.Message)
-                                        writeDone(answer, DoneError, 0)
-                                    End Try
-                                Case Else
-                                    writeError(answer, "Request type " & type & " is not supported by this stand-in.")
+        Protected Overrides Sub serve(ByVal client As TcpClient)
+            Using db As New SqliteConnection("Data Source=" & database & ";Version=3;")
+                db.Open()
+                Dim tx As SqliteTransaction = Nothing
+                Dim txId As Long = 0
+                Dim s As NetworkStream = client.GetStream()
+                Try
+                    Do
+                        Dim type As Byte
+                        Dim payload As Byte() = readMessage(s, type)
+                        If payload Is Nothing Then Exit Do
+                        Dim answer As New MemoryStream
+                        Select Case type
+                            Case PreLogin
+                                writePreLogin(answer)
+                            Case Login7
+                                writeLoginAck(answer)
+                            Case TransactionManager
+                                Dim pos As Integer = BitConverter.ToInt32(payload, 0)
+                                Select Case BitConverter.ToUInt16(payload, pos)
+                                    Case BeginTransaction
+                                        tx = db.BeginTransaction()
+                                        txId = Interlocked.Increment(nextTransaction)
+                                        writeEnvChange(answer, 8, BitConverter.GetBytes(txId), New Byte() {})
+                                    Case CommitTransaction
+                                        tx.Commit()
+                                        tx = Nothing
+                                        writeEnvChange(answer, 9, New Byte() {}, BitConverter.GetBytes(txId))
+                                    Case RollbackTransaction
+                                        tx.Rollback()
+                                        tx = Nothing
+                                        writeEnvChange(answer, 10, New Byte() {}, BitConverter.GetBytes(txId))
+                                End Select
+                                writeDone(answer, 0, 0)
+                            Case SqlBatch
+                                Dim pos As Integer = BitConverter.ToInt32(payload, 0)
+                                Dim sql As String = Encoding.Unicode.GetString(payload, pos, payload.Length - pos)
+                                Try
+                                    Using cmd As New SqliteCommand(sql, db, tx)
+                                        writeDone(answer, DoneCount, cmd.ExecuteNonQuery())
+                                    End Using
+                                Catch ex As SqliteException
+                                    writeError(answer, ex.Message)
                                     writeDone(answer, DoneError, 0)
-                            End Select
-                            writeMessage(s, answer.ToArray())
-                        Loop
-                    Catch ex As IOException
-                    Finally
-                        If tx IsNot Nothing Then tx.Rollback()
-                    End Try
-                End Using
+                                End Try
+                            Case Else
+                                writeError(answer, "Request type " & type & " is not supported by this stand-in.")
+                                writeDone(answer, DoneError, 0)
+                        End Select
+                        writeMessage(s, answer.ToArray())
+                    Loop
+                Catch ex As IOException
+                Finally
+                    If tx IsNot Nothing Then tx.Rollback()
+                End Try
             End Using
         End Sub
 

@@ -3,56 +3,23 @@
 ' licence server here must; sendMail appends the mail to an outbox file and answers True; any
 ' other action gets a SOAP fault. The program reaches it through http_proxy.
 Imports System.IO
-Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
-Imports System.Threading
 Imports System.Xml
 
 Namespace StubServers
 
     Public Class VendorService
+        Inherits LoopbackServer
+
         Public Const ServiceNamespace As String = "http://www.alsarix.com/alsarix/Service1"
         Private Const SoapNamespace As String = "http://schemas.xmlsoap.org/soap/envelope/"
 
-        Private ReadOnly listener As TcpListener
         Private ReadOnly outbox As String
 
         Public Sub New(ByVal port As Integer, ByVal outboxFile As String)
-            listener = New TcpListener(IPAddress.Loopback, port)
+            MyBase.New(port)
             outbox = outboxFile
-        End Sub
-
-        Public ReadOnly Property Port() As Integer
-            Get
-                Return CType(listener.LocalEndpoint, IPEndPoint).Port
-            End Get
-        End Property
-
-        ''' <summary>Starts answering on a background thread.</summary>
-        Public Sub Start()
-            listener.Start()
-            Dim t As New Thread(AddressOf acceptLoop) With {.IsBackground = True}
-            t.Start()
-        End Sub
-
-        Public Sub [Stop]()
-            listener.Stop()
-        End Sub
-
-        Private Sub acceptLoop()
-            Try
-                Do
-                    Using client As TcpClient = listener.AcceptTcpClient()
-                        Try
-                            serve(client.GetStream())
-                        Catch ex As IOException
-                        End Try
-                    End Using
-                Loop
-            Catch ex As SocketException
-            Catch ex As ObjectDisposedException
-            End Try
         End Sub
 
         Private Shared Function readLine(ByVal s As Stream) As String
@@ -65,7 +32,8 @@ Namespace StubServers
             Return sb.ToString()
         End Function
 
-        Private Sub serve(ByVal s As NetworkStream)
+        Protected Overrides Sub serve(ByVal client As TcpClient)
+            Dim s As NetworkStream = client.GetStream()
             readLine(s)
             Dim headers As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
             Do
