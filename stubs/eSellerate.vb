@@ -29,7 +29,7 @@ Namespace ESELLERATECONTROL365Lib
         End Function
 
         ''' <summary>0 when the purchase was paid.</summary>
-        Public Function Purchase(ByVal publisherID As String, ByVal productRef As String) As Integer
+        Public Function Purchase(ByVal publisherID As String, ByVal activationID As String) As Integer
             Return If(paid, 0, Unpaid)
         End Function
     End Class

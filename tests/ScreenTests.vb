@@ -70,6 +70,26 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub PaidPurchaseEndsTheTrialAndHidesBuyNow()
+        ESELLERATECONTROL365Lib.eSellerClass.setPaidForTest(True)
+        Try
+            Using report As New FormPrivacyReport(sb.Log)
+                report.Show()
+                Click(report.ButBuyNow)
+                For i = 1 To 200
+                    If Not report.ButBuyNow.Visible Then Exit For
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(10)
+                Next
+                Assert.False(report.ButBuyNow.Visible)
+                Assert.False(SamHistoryWiper.TrialMode)
+            End Using
+        Finally
+            ESELLERATECONTROL365Lib.eSellerClass.setPaidForTest(False)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CookieManagerListsMovesPostsAndCloses()
         Using cm As New CookieManager
             cm.populateCookies()

@@ -17,10 +17,9 @@ Public Class FormMain
 
     Private Sub showPane(ByVal pane As Control)
         Dim right As Panel = EzSplitPanelV1.getRightPanel()
-        For Each c As Control In right.Controls
+        For Each c As Control In right.Controls.Cast(Of Control)().ToArray()
             c.Dispose()
         Next
-        right.Controls.Clear()
         pane.Dock = DockStyle.Fill
         right.Controls.Add(pane)
     End Sub

@@ -29,13 +29,12 @@ Public Module SamHistoryWiper
     Public ReadOnly SerialPrefix As String = "ESG"
     Public ReadOnly PublisherKey As String = "publisher-key"
     Public ReadOnly activationID As String = "activation-id"
-    Public ReadOnly productRef As String = "product-ref"
     Public esellerate As ESELLERATECONTROL365Lib.eSellerClass
     Public ReadOnly eSelleratePatch As String = store & "/patch"
 
     Public enableSnNotification As Boolean = True
     Public maxSnNotification As Integer = 3
-    Public ReadOnly TrialDays As Integer = 30
+    Private Const TrialDays As Integer = 30
 
     Public Function getRegistryKey(ByVal keyPath As String, ByVal writable As Boolean) As RegistryKey
         If writable Then Return Registry.CurrentUser.CreateSubKey(keyPath)
@@ -93,7 +92,7 @@ Public Module SamHistoryWiper
     ''' <summary>Runs the store's purchase; 0 means paid, and ends the trial mode.</summary>
     Public Function purchase() As Integer
         If IsNothing(esellerate) Then esellerate = getEssellerate()
-        Dim ret As Integer = esellerate.Purchase(PublisherKey, productRef)
+        Dim ret As Integer = esellerate.Purchase(PublisherKey, activationID)
         logDebug.WriteLine("purchase returned " & ret)
         If ret = 0 Then TrialMode = False
         Return ret
@@ -149,7 +148,7 @@ Public Module SamHistoryWiper
     Public Sub showSplash()
         Using splash As New formSplash(productName & " is running in evaluation mode." & vbCrLf &
                                        "Purchase a license, or activate the serial number of your order, to keep using all of its features.",
-                                       PublisherKey, activationID, productRef, store)
+                                       PublisherKey, activationID, "", store)
             splash.Timer1.Enabled = True
             splash.ShowDialog()
         End Using
