@@ -157,7 +157,7 @@ Public Module SamHistoryWiper
     Public Sub Main()
         Directory.CreateDirectory(Repository)
         logDebug = New Global.com.alsarix.toolbox.samToolBox.clsLog(Path.Combine(Repository, "debug.log"))
-        isLockDownStarted()
+        isLockDownStarted() ' stores the first-run date when there is none yet
         Application.EnableVisualStyles()
         If TrialMode Then showSplash()
         Application.Run(New FormMain)
