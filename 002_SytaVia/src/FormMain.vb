@@ -24,8 +24,8 @@ Public Class FormMain
         right.Controls.Add(pane)
     End Sub
 
+    ''' <summary>Disposing the pane also takes it out of the right panel.</summary>
     Private Sub removePane(ByVal sender As Object, ByVal obj As Object)
-        EzSplitPanelV1.getRightPanel().Controls.Remove(CType(sender, Control))
         CType(sender, Control).Dispose()
     End Sub
 
