@@ -7,6 +7,16 @@ Public Class BrowserTests
 
     Private ReadOnly sb As New Sandbox
 
+    ''' <summary>An eraser whose wipe fails as on a file another program holds.</summary>
+    Private Class LockedFileEraser
+        Implements SureEraser.com.cylemex.Eraser.ISureEraser
+        Public Sub Wipe(ByVal fileName As String, ByVal deleteFolder As Boolean) Implements SureEraser.com.cylemex.Eraser.ISureEraser.Wipe
+            Throw New IOException("The file is in use: " & fileName)
+        End Sub
+        Public Sub setEraserRepetition(ByVal repetition As Integer) Implements SureEraser.com.cylemex.Eraser.ISureEraser.setEraserRepetition
+        End Sub
+    End Class
+
     Public Sub Dispose() Implements IDisposable.Dispose
         sb.Dispose()
     End Sub
@@ -76,6 +86,27 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
+    Public Sub FirefoxIsClosedAndWaitedForBeforeItsHistoryIsCleared()
+        Const key = "Software\Mozilla\Mozilla Firefox"
+        Dim exe = Path.Combine(sb.Base, "ffsleeper")
+        File.Copy("/bin/sleep", exe)
+        Dim ff = Firefox()
+        Assert.Null(ff.getFirefoxProcess())
+        Dim browser = Process.Start(exe, "30")
+        SetValues(Registry.LocalMachine, key & "\1.0\Main", "PathToExe", "C:\Tools\ffsleeper.exe")
+        Try
+            ff.detectBrowser("firefox")
+            Using boxes As New MessageBoxes With {.Answer = DialogResult.Yes}
+                ff.clearHistory(True)
+            End Using
+            Assert.True(browser.HasExited)
+        Finally
+            DeleteKey(Registry.LocalMachine, key)
+            If Not browser.HasExited Then browser.Kill()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NetscapeFindsItsSltProfile()
         Dim profile = Path.Combine(sb.AppData & "\Mozilla\Profiles\Default", "me.slt")
         Directory.CreateDirectory(profile)
@@ -105,6 +136,9 @@ Public Class BrowserTests
         Assert.False(File.Exists(cached) OrElse File.Exists(temp) OrElse File.Exists(cookies))
         Assert.DoesNotContain(history, Function(f) File.Exists(f))
         Assert.True(File.Exists(prefs))
+
+        Directory.Delete(profile, True)
+        chrome.clearHistory()
     End Sub
 
     <Fact>
@@ -140,6 +174,15 @@ Public Class BrowserTests
             Assert.Equal({cached, globalHist, userHist, autosave, session, cookies}, cleaned)
             Assert.DoesNotContain(cleaned, Function(f) File.Exists(f))
             Assert.False(opera.cleanSavedSessionHistory())
+
+            Sandbox.MakeFile(globalHist)
+            cleaned.Clear()
+            Dim failed As New List(Of String)
+            AddHandler opera.fileCleanError, Sub(f, msg) failed.Add(f)
+            opera.setEraser(New LockedFileEraser)
+            Assert.False(opera.cleanGlobalHistory())
+            Assert.Equal({globalHist}, failed)
+            Assert.Empty(cleaned)
         Finally
             DeleteKey(Registry.CurrentUser, key)
         End Try

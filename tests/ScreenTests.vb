@@ -123,33 +123,38 @@ Public Class ScreenTests
     <Fact>
     Public Sub StartupManagerListsDisablesEnablesAndRemoves()
         Const run = "Software\Microsoft\Windows\CurrentVersion\Run"
-        SetValues(Registry.CurrentUser, run, "StartupTest", "/opt/tool/tool.exe /min")
+        ' A registry entry named as the win.ini one: a win.ini row must not act on it.
+        SetValues(Registry.CurrentUser, run, "StartupTest", "/opt/tool/tool.exe /min", "/opt/old/loader.exe", "/opt/old/loader.exe")
         File.WriteAllText(sb.WinDir & "\win.ini", "[windows]" & vbLf & "load=/opt/old/loader.exe" & vbLf & "run=" & vbLf)
         Dim wsm As New WinStartupManager
         Dim host = Hosted(wsm)
         Try
             Dim items = wsm.ctlWSMListView.Items.Cast(Of ListViewItem)
             Dim regItem = items.Single(Function(i) i.Text = "StartupTest")
-            Dim iniItem = items.Single(Function(i) i.Text = "/opt/old/loader.exe")
+            Dim iniItem = items.Single(Function(i) i.Text = "/opt/old/loader.exe" AndAlso i.SubItems(1).Text = "Win.Ini")
             Assert.Equal("Current User", regItem.SubItems(1).Text)
             Assert.Equal("Win.Ini", iniItem.SubItems(1).Text)
-            Dim value = Function() Registry.CurrentUser.OpenSubKey(run).GetValue("StartupTest")
+            Dim value = Function(name As String) Registry.CurrentUser.OpenSubKey(run).GetValue(name)
 
             regItem.Checked = True
-            ClickToolBar(wsm.ToolBar1, wsm.tbDisable)
-            Assert.Equal(";/opt/tool/tool.exe /min", value())
-            Assert.Equal("Disabled", regItem.SubItems(3).Text)
-            ClickToolBar(wsm.ToolBar1, wsm.tbEnable)
-            Assert.Equal("/opt/tool/tool.exe /min", value())
-
             iniItem.Checked = True
+            ClickToolBar(wsm.ToolBar1, wsm.tbDisable)
+            Assert.Equal(";/opt/tool/tool.exe /min", value("StartupTest"))
+            Assert.Equal("Disabled", regItem.SubItems(3).Text)
+            Assert.Contains("load=/opt/old/loader.exe", File.ReadAllText(sb.WinDir & "\win.ini"))
+            Assert.Equal("/opt/old/loader.exe", value("/opt/old/loader.exe"))
+            ClickToolBar(wsm.ToolBar1, wsm.tbEnable)
+            Assert.Equal("/opt/tool/tool.exe /min", value("StartupTest"))
+
             ClickToolBar(wsm.ToolBar1, wsm.tbRemove)
-            Assert.Null(value())
+            Assert.Null(value("StartupTest"))
+            Assert.Equal("/opt/old/loader.exe", value("/opt/old/loader.exe"))
             Assert.DoesNotContain("loader.exe", File.ReadAllText(sb.WinDir & "\win.ini"))
-            Assert.Empty(wsm.ctlWSMListView.Items.Cast(Of ListViewItem).Where(Function(i) i.Text = "StartupTest" OrElse i.Text.Contains("loader")))
+            Assert.Empty(wsm.ctlWSMListView.Items.Cast(Of ListViewItem).Where(Function(i) i.Text = "StartupTest" OrElse i.SubItems(1).Text = "Win.Ini" AndAlso i.Text = "/opt/old/loader.exe"))
         Finally
             host.Dispose()
             Registry.CurrentUser.OpenSubKey(run, True).DeleteValue("StartupTest", False)
+            Registry.CurrentUser.OpenSubKey(run, True).DeleteValue("/opt/old/loader.exe", False)
         End Try
     End Sub
 
@@ -173,6 +178,7 @@ Public Class ScreenTests
     Public Sub ExecutableIsCutFromItsSwitchesAndSearchedForInWindowsFolders()
         Assert.Equal("C:\Tools\app.exe", GeneralModule.getExecutable("""C:\Tools\app.exe"" /s"))
         Assert.Equal("C:\Tools\app.exe", GeneralModule.getExecutable("C:\Tools\app.exe arg"))
+        Assert.Equal("C:\Tools\APP.EXE", GeneralModule.getExecutable("C:\Tools\APP.EXE arg"))
         Dim notepad = Sandbox.MakeFile(Path.Combine(sb.WinDir, "notepad.exe"))
         Assert.Equal(notepad, GeneralModule.getExecutable("notepad.exe a.txt"))
         Assert.Equal("missing.exe", GeneralModule.getExecutable("missing.exe"))
@@ -186,7 +192,7 @@ Public Class ScreenTests
             Using report As New FormPrivacyReport(sb.Log)
                 report.Show()
                 Assert.Equal(2, report.LstRunHistory.Items.Count)
-                Assert.Equal("Total Number of Run History Items:  1", report.LblMsgHistory.Text)
+                Assert.Equal("Total Number of Run History Items:  2", report.LblMsgHistory.Text)
                 Assert.Equal(400, report.ProgressBar1.Maximum)
                 Assert.Equal(report.chkCookiesList.Items.Count + 2 + report.lstRecent.Items.Count, report.ProgressBar1.Value)
                 Assert.True(report.ButBuyNow.Visible)
@@ -253,6 +259,26 @@ Public Class ScreenTests
             window.Close()
             Assert.Equal(1, closings)
             Assert.True(window.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UndockableWindowBlinksItsStatusWhileStillAnswering()
+        Using window As New FormUndockable
+            window.Show()
+            Dim bar = Find(Of StatusBar)(window, "StatusBar1")
+            bar.Text = "Docked"
+            Dim timer = CType(GetType(FormUndockable).GetProperty("Timer1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(window), Timer)
+            Dim watch = Stopwatch.StartNew()
+            GetType(Timer).GetMethod("OnTick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(timer, {EventArgs.Empty})
+            Assert.InRange(watch.ElapsedMilliseconds, 0, 1000)
+            Dim shown As New List(Of String)
+            Do While watch.ElapsedMilliseconds < 4000
+                Application.DoEvents()
+                If shown.LastOrDefault() <> bar.Text Then shown.Add(bar.Text)
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.Equal({"Docked", "", "Docked", "", "Docked", "", "Docked", "", "Docked"}, shown)
         End Using
     End Sub
 

@@ -33,15 +33,16 @@ Public Class SqlServerTests
     Public Sub InsertWithoutAutoCommitLandsOnlyAtCommit()
         Dim data As New samDataClass(connString)
         data.RunSQLTransaction(connString, "INSERT INTO history VALUES (2, 'http://other.example/')", False)
+        data.RunSQLTransaction(connString, "INSERT INTO history VALUES (3, 'http://third.example/')", False)
         Assert.Equal(0L, CountRows(db, "history"))
         data.commitTransaction()
-        Assert.Equal(1L, CountRows(db, "history"))
+        Assert.Equal(2L, CountRows(db, "history"))
     End Sub
 
     <Fact>
     Public Sub FailingStatementIsRolledBackAndLeavesNothing()
         Dim data As New samDataClass(connString)
-        data.RunSQLTransaction(connString, "INSERT INTO history VALUES (3, 'kept?'); INSERT INTO missing VALUES (1)")
+        Assert.ThrowsAny(Of Exception)(Sub() data.RunSQLTransaction(connString, "INSERT INTO history VALUES (3, 'kept?'); INSERT INTO missing VALUES (1)"))
         Assert.Equal(0L, CountRows(db, "history"))
         data.RunSQLTransaction(connString, "INSERT INTO history VALUES (4, 'after the failure')")
         Assert.Equal(1L, CountRows(db, "history"))

@@ -20,16 +20,18 @@ Public Class WiperBaseTests
         Dim gone1 = Sandbox.MakeFile(Path.Combine(sb.Temp, "a.txt"))
         Dim gone2 = Sandbox.MakeFile(Path.Combine(sb.Temp, "sub", "b.txt"))
         Dim keep = Sandbox.MakeFile(Path.Combine(sb.Temp, "keep.txt"))
+        Dim keepByName = Sandbox.MakeFile(Path.Combine(sb.Temp, "cookies\bare.txt"))
         Dim winTmp = Sandbox.MakeFile(Path.Combine(sb.WinDir, "x.tmp"))
         Dim winOther = Sandbox.MakeFile(Path.Combine(sb.WinDir, "x.ini"))
         Dim winTemp = Sandbox.MakeFile(Path.Combine(sb.WinDir, "temp", "y.log"))
         wiper.add(keep)
+        wiper.add("bare.txt")
 
         wiper.clearTemp()
         wiper.cleanWindowsTemp()
 
         Assert.False(File.Exists(gone1) OrElse File.Exists(gone2) OrElse Directory.Exists(Path.Combine(sb.Temp, "sub")))
-        Assert.True(File.Exists(keep))
+        Assert.True(File.Exists(keep) AndAlso File.Exists(keepByName))
         Assert.False(File.Exists(winTmp) OrElse File.Exists(winTemp))
         Assert.True(File.Exists(winOther))
     End Sub
@@ -152,7 +154,7 @@ Public Class WiperBaseTests
 
         wiper.clearFileExeptionList()
         Assert.Empty(wiper.getExceptionList())
-        wiper.loadFileExceptionList(listFile)
+        Assert.True(wiper.loadFileExceptionList(listFile))
         Assert.Equal(2, wiper.getExceptionList().Count)
 
         Assert.True(wiper.remove("C:\Cookies\me@site.txt"))

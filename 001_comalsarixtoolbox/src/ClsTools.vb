@@ -148,6 +148,7 @@ Public Class ClsTools
         Catch ex As Exception
             Throw New Exception("ReadFile Exception ", ex)
         Finally
+            If fs IsNot Nothing Then fs.Close()
             fs = Nothing
         End Try
 

@@ -41,11 +41,12 @@ Public Class IOutilityClass
             xs = New XmlSerializer(myType, extraTypes)   'Example with added type
         End If
 
-        Dim writer As New StreamWriter(fs)
-        writeLog("Serializing " & nItem.ToString)
-        xs.Serialize(writer, nItem)
-        writeLog("Closing serializer stream")
-        writer.Close()
+        Using writer As New StreamWriter(fs)
+            writeLog("Serializing " & nItem.ToString)
+            xs.Serialize(writer, nItem)
+            writeLog("Closing serializer stream")
+            writer.Close()
+        End Using
     End Sub
 
     Function getDataFromXml(ByVal filename As String, ByVal theType As Type, Optional ByVal extraTypes() As Type = Nothing) As Object
@@ -63,12 +64,13 @@ Public Class IOutilityClass
             xrs.CheckCharacters = False
             xrs.IgnoreComments = True
             xrs.IgnoreWhitespace = True
-            Dim reader As XmlReader = XmlReader.Create(filename, xrs)
+            Using reader As XmlReader = XmlReader.Create(filename, xrs)
 
-            ret = xs.Deserialize(reader)
+                ret = xs.Deserialize(reader)
 
 
-            reader.Close()
+                reader.Close()
+            End Using
 
 
         Catch ex As Exception
@@ -113,15 +115,16 @@ Public Class IOutilityClass
         Dim ret As Object = Nothing
 
         Try
-            Dim fs As New FileStream(filename, FileMode.Open)
+            Using fs As New FileStream(filename, FileMode.Open)
 
-            Dim bf As New BinaryFormatter()
+                Dim bf As New BinaryFormatter()
 
-            writeLog("Deserializing from stream filename: " & filename)
-            ret = bf.Deserialize(fs)
-            writeLog("Desrializing from stream completed.")
+                writeLog("Deserializing from stream filename: " & filename)
+                ret = bf.Deserialize(fs)
+                writeLog("Desrializing from stream completed.")
 
-            fs.Close()
+                fs.Close()
+            End Using
         Catch ex As SerializationException
             writeLog("Failed to deserialize. Reason: " & ex.Message)
         End Try

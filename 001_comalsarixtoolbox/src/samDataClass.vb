@@ -53,9 +53,11 @@ Public Class samDataClass
             End If
         End If
 
-        'Start a new transaction
+        'Start a new transaction, or go on with the one still waiting for commitTransaction
         oCMD = myConnection.CreateCommand
-        oTransaction = myConnection.BeginTransaction(IsolationLevel.ReadCommitted)
+        If oTransaction Is Nothing OrElse oTransaction.Connection Is Nothing Then
+            oTransaction = myConnection.BeginTransaction(IsolationLevel.ReadCommitted)
+        End If
 
         'enroll the command in a transaction
         oCMD.Transaction = oTransaction
@@ -84,6 +86,8 @@ Public Class samDataClass
                 ' this method causes an exception to be thrown
                 sConn = oTransaction.Connection
             End Try
+            ' The caller learns that the statement failed
+            Throw
 
         Finally
 

@@ -84,9 +84,8 @@ Public Class FormPrivacyReport
             lstRecent.Items.AddRange(wiper.getRecentList)
 
             If lstRecent.Items.Count > 0 Then
-                ' The label shows one less than the item count, so 10 links display as " 9". Str
-                ' adds the leading space.
-                lblMsgRecDoc.Text = "Total Number of Recent Document Links found: " & Str(lstRecent.Items.Count - 1)
+                ' Str adds the leading space, so 10 links display as " 10".
+                lblMsgRecDoc.Text = "Total Number of Recent Document Links found: " & Str(lstRecent.Items.Count)
             Else
                 lblMsgRecDoc.Text = "Recent Document List is Clean."
             End If
@@ -114,8 +113,7 @@ Public Class FormPrivacyReport
             Next
             LstRunHistory.EndUpdate()
             If LstRunHistory.Items.Count > 0 Then
-                ' Same count rule as the other lists: one less than Items.Count.
-                LblMsgHistory.Text = "Total Number of Run History Items: " & Str(LstRunHistory.Items.Count - 1)
+                LblMsgHistory.Text = "Total Number of Run History Items: " & Str(LstRunHistory.Items.Count)
             Else
                 LblMsgHistory.Text = "Run Command History is clean."
             End If
@@ -162,8 +160,7 @@ Public Class FormPrivacyReport
         Try
             chkCookiesList.Items.AddRange(clean.getCookies(False))
             If chkCookiesList.Items.Count > 0 Then
-                ' Same count rule as the other lists: one less than Items.Count.
-                Dim msg As String = "Total Number of Cookies Stored on Your Computer: " & Str(chkCookiesList.Items.Count - 1)
+                Dim msg As String = "Total Number of Cookies Stored on Your Computer: " & Str(chkCookiesList.Items.Count)
                 lblTotalCookies.Text = msg
             Else
                 lblTotalCookies.Text = "No Cookies Was Found on Your Computer."
@@ -207,10 +204,9 @@ Public Class FormPrivacyReport
                     Try
                         Dim sCurrentFile As String = fs.FullName
                         Dim nCurrAttributes As Long = System.IO.File.GetAttributes(fs.FullName)
-                        ' Only attribute sums 33 to 35 are reset to Normal before deleting.
-                        ' Archive (32) plus ReadOnly (1) gives 33 and is reset, but a file that is
-                        ' only ReadOnly (1) is not.
-                        If nCurrAttributes > 32L And nCurrAttributes < 36L Then
+                        ' A read-only file, whatever its other flags, is reset to Normal before
+                        ' deleting.
+                        If (nCurrAttributes And IO.FileAttributes.ReadOnly) <> 0 Then
                             System.IO.File.SetAttributes(fs.FullName, IO.FileAttributes.Normal)
                         End If
                         System.IO.File.Delete(sCurrentFile)

@@ -64,9 +64,9 @@ Public Class FormUndockable
 
     ''' <summary>
     ''' Disabling first makes the blink run once per activation, and Activated turns it back on.
-    ''' Four passes of 900 ms block this thread for about 3.6 seconds.
+    ''' Four passes of 900 ms, awaited so the window keeps painting and the blink shows.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+    Private Async Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         'Stop the timer
         Timer1.Enabled = False
         'Flash the status text
@@ -74,8 +74,9 @@ Public Class FormUndockable
         Dim F As Short = 0
         For F = 0 To 3
             Me.StatusBar1.Text() = WarningText
-            System.Threading.Thread.Sleep(900)
+            Await System.Threading.Tasks.Task.Delay(450)
             Me.StatusBar1.Text() = ""
+            Await System.Threading.Tasks.Task.Delay(450)
         Next
 
         'Restore the status text

@@ -43,11 +43,12 @@ Module GeneralModule
 
 
     ''' <summary>
-    ''' The extensions are checked in this fixed order, and the first one found wins. The match is
-    ''' case-sensitive. Returns -1 if none matches.
+    ''' The extensions are checked in this fixed order, and the first one found wins. The match
+    ''' ignores case. Returns -1 if none matches.
     ''' </summary>
     Public Function getExtensionIndex(ByVal filename As String) As Integer
         Dim i As Integer = -1
+        filename = LCase(filename)
         i = filename.LastIndexOf(".exe")
         If i > -1 Then
             Return i

@@ -113,9 +113,9 @@ Public Class CtlListview
     Protected Overrides Sub OnHandleDestroyed(ByVal e As System.EventArgs)
 
         Try
-            ' The items are emptied as the native handle is destroyed, so the list holds nothing
-            ' once it is closed.
-            If Me.Items.Count > 0 Then
+            ' The items are emptied as the native handle is destroyed for good, so the list holds
+            ' nothing once it is closed; a handle recreated for a property change keeps them.
+            If Not Me.RecreatingHandle AndAlso Me.Items.Count > 0 Then
                 Me.Items.Clear()
             End If
             MyBase.OnHandleDestroyed(e)

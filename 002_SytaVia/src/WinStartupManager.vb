@@ -69,10 +69,9 @@ Partial Public Class WinStartupManager
         Try
             Dim startupPath As String = Environment.GetFolderPath(Environment.SpecialFolder.Startup)
             getStartupFolderInfo(startupPath)
-            ' Derives the all-users folder by swapping the user name in the path; String.Replace
-            ' swaps every occurrence. A path that doesn't exist is skipped by
-            ' getStartupFolderInfo.
-            startupPath = startupPath.Replace(Environment.UserName, "All users")
+            ' The all-users startup folder, wherever this Windows version keeps it. A path that
+            ' doesn't exist is skipped by getStartupFolderInfo.
+            startupPath = Environment.GetFolderPath(Environment.SpecialFolder.CommonStartup)
             getStartupFolderInfo(startupPath)
 
             ' Show win.ini startup items
@@ -95,6 +94,10 @@ Partial Public Class WinStartupManager
             Dim curRegValue As String
             Dim keyString As String = "Software\Microsoft\Windows\CurrentVersion\Run"
             For Each litem In ctlWSMListView.CheckedItems
+                ' Each row opens its own key: a row that isn't a registry row gets none.
+                If Not IsNothing(regKey) Then regKey.Close()
+                regKey = Nothing
+                keyString = "Software\Microsoft\Windows\CurrentVersion\Run"
                 ' Matches the lower-cased labels that setupListViewUI, getStartupFolderInfo and
                 ' getStartupFromWinIni put in column 1, so those labels and these cases must
                 ' change together.
@@ -112,7 +115,8 @@ Partial Public Class WinStartupManager
                     Case "startup folder"
                         Call setStartupFolderLink(actionType, litem)
                     Case "win.ini"
-                        Call removeFromWinIni(litem.Text, litem)
+                        ' win.ini entries can only be removed; Disable and Enable leave them alone.
+                        If actionType = statusType.remove Then Call removeFromWinIni(litem.Text, litem)
                 End Select
 
                 If Not IsNothing(regKey) Then
@@ -160,6 +164,7 @@ Partial Public Class WinStartupManager
                     End Select
                 End If
             Next
+            If Not IsNothing(regKey) Then regKey.Close()
             ctlWSMListView.Refresh()
         Catch e As Exception
             ' The first exception ends the loop, so later checked items are left untouched and
@@ -196,10 +201,10 @@ Partial Public Class WinStartupManager
         With ir
             Dim curLoad As String = .ReadString("windows", "load", "")
             If curLoad <> "" Then
-                ' The load line is tried first and only one line is changed per call. Replace
-                ' removes every occurrence of the text in that line.
-                If InStr(curLoad, what) > 0 Then
-                    curLoad = curLoad.Replace(what, "")
+                ' The load line is tried first and only one line is changed per call. Only the
+                ' space-separated entries equal to the text are removed from that line.
+                If Array.IndexOf(Split(curLoad, " "), what) > -1 Then
+                    curLoad = Join(Array.FindAll(Split(curLoad, " "), Function(t) t <> what), " ")
                     .Write("windows", "load", curLoad)
 
                     ' Update ListView
@@ -210,8 +215,8 @@ Partial Public Class WinStartupManager
             End If
             Dim curRun As String = .ReadString("windows", "run", "")
             If curRun <> "" Then
-                If InStr(curRun, what) > 0 Then
-                    curRun = curRun.Replace(what, "")
+                If Array.IndexOf(Split(curRun, " "), what) > -1 Then
+                    curRun = Join(Array.FindAll(Split(curRun, " "), Function(t) t <> what), " ")
                     .Write("windows", "run", curRun)
 
                     ' Update ListView
@@ -355,9 +360,10 @@ Partial Public Class WinStartupManager
             For Each curFile In fileArray
                 ' Skips .ini files in the folder unless the name ends in "_disabled".
                 If Not curFile.EndsWith(".ini") Or curFile.EndsWith("_disabled") Then
-                    ' Mid is 1-based, so +2 is the first character after the last backslash.
+                    ' Mid is 1-based, so +2 is the first character after the last backslash. The
+                    ' whole file name is kept, so a "_disabled" after its extension is seen below.
                     first = curFile.LastIndexOf("\") + 2 ' get first position
-                    last = curFile.IndexOf(".") - 4         ' Get nbr of characters
+                    last = Len(curFile) - first + 1         ' Get nbr of characters
                     curListObj = Mid(curFile, first, last)    ' Extract application name
                     If Not curListObj.EndsWith("_disabled") Then
                         ' Add item to listbox

@@ -127,7 +127,8 @@ Namespace CleanUpLibrary
 
             ' This also catches names that only start with History, such as journal files. The
             ' History file removed above shows up again here only if its deletion left it in
-            ' place.
+            ' place. Without a profile folder there is nothing more to clean.
+            If Not Directory.Exists(Me.baseDir) Then Return
             histFileArr = Directory.GetFiles(Me.baseDir, "History*")
 
             If histFileArr.Length > 0 Then

@@ -95,12 +95,11 @@ Namespace CleanUpLibrary
             Return Me.operaDetected
         End Function
         ''' <summary>
-        ''' The Boolean from deleteFile is discarded. This returns False only when an exception
-        ''' escapes it.
+        ''' False when deleteFile reports the file could not be cleaned, or an exception escapes it.
         ''' </summary>
         Public Function cleanGlobalHistory() As Boolean
             Try
-                Me.deleteFile(Me.opStruct.globalHistory)
+                If Not Me.deleteFile(Me.opStruct.globalHistory) Then Return False
                 Return True
             Catch ex As Exception
                 If Not IsNothing(Me.log) Then Me.log.WriteLine(ex.ToString)
@@ -109,7 +108,7 @@ Namespace CleanUpLibrary
         End Function
         Public Function cleanUserHistory() As Boolean
             Try
-                Me.deleteFile(Me.opStruct.userHistory)
+                If Not Me.deleteFile(Me.opStruct.userHistory) Then Return False
                 Return True
             Catch ex As Exception
                 If Not IsNothing(Me.log) Then Me.log.WriteLine(ex.ToString)
@@ -130,6 +129,7 @@ Namespace CleanUpLibrary
 
                 OperaRegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Opera Software")
                 s = CType(OperaRegKey.GetValue("Last Directory3", ""), String)
+                OperaRegKey.Close()
                 If s <> "" Then
                     Me.OperaInstallDir = s
                     s = s & "\Opera.exe"
@@ -230,8 +230,8 @@ Namespace CleanUpLibrary
 
         ''' <summary>
         ''' Only the files directly inside each cache folder are deleted, and subfolders are left
-        ''' alone. The inner Try lets the other folders go on when one fails. No value is assigned,
-        ''' so the result is always False; outcomes arrive through the events.
+        ''' alone. The inner Try lets the other folders go on when one fails. True once every folder
+        ''' was visited; each file's outcome arrives through the events.
         ''' </summary>
         Public Function cleanCache() As Boolean
             Dim cacheDir As String, files() As String, f As String
@@ -246,9 +246,10 @@ Namespace CleanUpLibrary
                             Next
                         End If
                     Catch caex As Exception
-                        Me.log.WriteLine(caex.ToString)
+                        If Not IsNothing(Me.log) Then Me.log.WriteLine(caex.ToString)
                     End Try
                 Next
+                Return True
             Catch ex As Exception
                 If Not IsNothing(Me.log) Then Me.log.WriteLine(ex.ToString)
 
@@ -286,9 +287,8 @@ Namespace CleanUpLibrary
                 Try
                     Dim attr As FileAttribute
                     attr = File.GetAttributes(fName)
-                    ' Archive is 32, so 33 to 35 is Archive combined with ReadOnly (1), Hidden (2)
-                    ' or both. Those are reset to Normal before removal.
-                    If attr > FileAttribute.Archive And attr < 36 Then File.SetAttributes(fName, FileAttributes.Normal)
+                    ' A read-only file, whatever its other flags, is reset to Normal before removal.
+                    If (attr And FileAttribute.ReadOnly) <> 0 Then File.SetAttributes(fName, FileAttributes.Normal)
                     Dim fInfo As New IO.FileInfo(fName)
                     ' The length is read now because the file is gone after the wipe or delete.
                     Dim flen = fInfo.Length
@@ -296,7 +296,8 @@ Namespace CleanUpLibrary
                         Try
                             eraser.Wipe(fName, False)
                         Catch ex As Exception
-
+                            ' A failed wipe is reported as an error by the outer Catch.
+                            Throw
                         End Try
 
                     Else

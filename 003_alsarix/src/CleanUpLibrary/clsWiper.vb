@@ -29,6 +29,7 @@ Public Class clsWiper
             Dim tempPath As String
 
             tempPath = findRegValue("Download Directory", RegKey)
+            If Not IsNothing(RegKey) Then RegKey.Close()
             If tempPath <> "" Then
                 Dim fInfo As New FileInfo(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Internet Explorer\iexplore.exe")
                 Return fInfo.Exists
@@ -70,6 +71,7 @@ Public Class clsWiperRealPlayer
                     tempPath = Key.GetValue(tmp, "")
                     If tempPath <> "" Then Exit For
                 Next
+                Key.Close()
             Catch ex As Exception
                 If Not IsNothing(logDebug) Then logDebug.WriteLine(ex.ToString)
             End Try
@@ -85,7 +87,7 @@ Public Class clsWiperRealPlayer
                 If Not IsNothing(logDebug) Then logDebug.WriteLine(ex.ToString)
             End Try
 
-            keyValues = Key.GetValueNames
+            If Not IsNothing(Key) Then keyValues = Key.GetValueNames
 
             If tempPath <> "" Then
                 ' Drops the last six characters and appends "\History", e.g. "D:\Real\Cache"
@@ -93,7 +95,7 @@ Public Class clsWiperRealPlayer
                 ' logs it, leaving downloadDir empty.
                 tmpHistory = tempPath.Substring(0, tempPath.Length - 6) & "\History"
             End If
-            Key.Close()
+            If Not IsNothing(Key) Then Key.Close()
 
             Me.downloadDir = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\Download"
         Catch ex As Exception
@@ -170,6 +172,7 @@ Public Class clsWiperRealPlayer
 
                 End Try
             Loop
+            RegKey.Close()
 
         Catch Exc As Exception
 
@@ -427,6 +430,7 @@ Public Class clsFireFoxWiper
 
         RegKey = Registry.LocalMachine.OpenSubKey("Software\Mozilla\Mozilla FireFox")
         idir = findRegValue("PathToExe", RegKey)
+        If Not IsNothing(RegKey) Then RegKey.Close()
         If idir = "" Then
             idir = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Mozilla Firefox"
             Return File.Exists(idir & "\firefox.exe")
@@ -499,10 +503,10 @@ Public Class clsFireFoxWiper
         getFirefoxProcess = Nothing
         For Each p In processes
             If p.ProcessName = processName Then
-                Exit For
+                Return p
             End If
         Next
-        Return p
+        Return Nothing
     End Function
 
     Public Overrides Sub clearHistory()
@@ -540,7 +544,11 @@ Public Class clsFireFoxWiper
             msg = msg & "May I close " & browserID & " so I can clean Its History as you requested?"
 
             If MsgBox(msg, MsgBoxStyle.YesNo, "File in use " & browserID & " is running") = MsgBoxResult.Yes Then
-                getFirefoxProcess.Kill()
+                ' Killed and waited for, so the history file is no longer held when it is cleared.
+                With getFirefoxProcess()
+                    .Kill()
+                    .WaitForExit()
+                End With
                 clearHistory()
             Else
                 MsgBox("FireFox History not erased, please close Firefox and try again.", MsgBoxStyle.Exclamation, "Firefox History")
@@ -625,6 +633,7 @@ Public Class clsFireFoxWiper
                         item.Host = CType(reader.GetValue(3), String)
                         cookies.Add(item)
                     Loop
+                    reader.Close()
                 End If
 
             Catch ex As Exception

@@ -14,7 +14,7 @@ Namespace CleanUpLibrary
     Public MustInherit Class clsWiperBase
 
 
-        Declare Function SHEmptyRecycleBin Lib "shell32.dll" Alias "SHEmptyRecycleBinA" (ByVal hwnd As IntPtr, <MarshalAs(System.Runtime.InteropServices.UnmanagedType.VBByRefStr)> ByRef pszRootPath As String, ByVal dwFlags As Long) As Long
+        Declare Function SHEmptyRecycleBin Lib "shell32.dll" Alias "SHEmptyRecycleBinA" (ByVal hwnd As IntPtr, <MarshalAs(System.Runtime.InteropServices.UnmanagedType.VBByRefStr)> ByRef pszRootPath As String, ByVal dwFlags As Integer) As Integer
         Declare Function SHUpdateRecycleBinIcon Lib "shell32.dll" Alias "SHUpdateRecycleBinIcon" () As Long
         Private ReadOnly MOVEFILE_DELAY_UNTIL_REBOOT As Integer = &H4
         <DllImport("kernel32.dll", EntryPoint:="MoveFileEx", CharSet:=CharSet.Unicode)>
@@ -271,6 +271,7 @@ Namespace CleanUpLibrary
 
                     Loop
                     ReadThis.Close()
+                    Return True
                 Else
                     logDebug.WriteLine("File exception list: " & toLoad & " does not exist")
                 End If
@@ -354,7 +355,7 @@ Namespace CleanUpLibrary
                 While fileExceptItor.MoveNext()
                     Dim sitem As String = CType(fileExceptItor.Current, String)
 
-                    If sitem.IndexOf(theFile) > 0 Then
+                    If sitem.IndexOf(theFile) > -1 Then
                         bFound = True
                         Exit While
                     End If
@@ -376,11 +377,9 @@ Namespace CleanUpLibrary
                 Dim attribs As FileAttribute
                 Try
                     attribs = (File.GetAttributes(fName))
-                    ' Archive is 32, ReadOnly 1 and Hidden 2, so the range 33 to 35 catches
-                    ' archive files that are also read-only, hidden or both. Those are reset to
-                    ' Normal so the wipe or delete is not refused. Other attribute mixes are left
-                    ' as they are.
-                    If (attribs > 32) And (attribs < 36) Then
+                    ' A read-only file, whatever its other flags, is reset to Normal so the wipe
+                    ' or delete is not refused. Other attribute mixes are left as they are.
+                    If (attribs And FileAttribute.ReadOnly) <> 0 Then
                         File.SetAttributes(fName, FileAttributes.Normal)
 
                     End If
@@ -493,6 +492,7 @@ Namespace CleanUpLibrary
 
                         Else ' find the subkeys of this subkey
                             strV = findRegValue(toFind, rgkey)
+                            rgkey.Close()
                             If strV <> "" Then
                                 Return strV
 
@@ -598,16 +598,18 @@ Namespace CleanUpLibrary
             Dim lResult As Long = noResult
             Try
                 ' SHEmptyRecycleBin flags are 1 for no confirmation, 2 for no progress UI and 4
-                ' for no sound. So 0 asks and shows progress, 5 shows progress only, and 7 is
-                ' fully silent. A null root path empties the bin on every drive.
+                ' for no sound. So 0 asks and shows progress, 2 asks only, 5 shows progress only,
+                ' and 7 is fully silent. A null root path empties the bin on every drive.
                 If (confirm And progressui) Then
-                    lResult = SHEmptyRecycleBin(IntPtr.Zero, Nothing, 0)
+                    lResult = SHEmptyRecycleBin(formHandle, rootPath, 0)
 
 
+                ElseIf confirm Then
+                    lResult = SHEmptyRecycleBin(formHandle, rootPath, 2)
                 ElseIf progressui Then
-                    lResult = SHEmptyRecycleBin(IntPtr.Zero, Nothing, 5)
+                    lResult = SHEmptyRecycleBin(formHandle, rootPath, 5)
                 Else
-                    lResult = SHEmptyRecycleBin(IntPtr.Zero, Nothing, 7)
+                    lResult = SHEmptyRecycleBin(formHandle, rootPath, 7)
                 End If
 
                 SHUpdateRecycleBinIcon()
@@ -732,11 +734,13 @@ Namespace CleanUpLibrary
 
                 If (rgDirs.Length > 0) Then
                     For Each sDir In rgDirs
-                        nReturnValue = cleanDirectory(sDir, pattern, False)
+                        Dim subResult As Boolean = cleanDirectory(sDir, pattern, False)
+                        ' Any failure, here or in an earlier folder, makes the whole result False.
+                        nReturnValue = nReturnValue And subResult
                         ' A subfolder is removed only when its own clean reported success and it
                         ' holds no files at the top level. Directory.Delete is not recursive, so a
                         ' folder that still has subfolders throws, and that is reported.
-                        If nReturnValue Then
+                        If subResult Then
                             Try
                                 Dim fileArray As String() = Directory.GetFiles(sDir, "*.*", SearchOption.TopDirectoryOnly)
                                 If fileArray.Length < 1 Then
@@ -789,8 +793,9 @@ Namespace CleanUpLibrary
                 If (rgDirs.Length > 0) Then
                     For Each sDir In rgDirs
                         Try
-                            nReturnValue = cleanDirectory(sDir)
-                            If nReturnValue Then
+                            Dim subResult As Boolean = cleanDirectory(sDir)
+                            nReturnValue = nReturnValue And subResult
+                            If subResult Then
                                 Directory.Delete(sDir)
                             End If
                         Catch excp As Exception
@@ -868,7 +873,7 @@ Namespace CleanUpLibrary
                 ' Nothing list from getRecentList fails the same way.
                 For Each irem As String In strArrayauxx
                     attribs = CType(File.GetAttributes(irem), Long)
-                    If (attribs > 32) And (attribs < 36) Then
+                    If (attribs And FileAttributes.ReadOnly) <> 0 Then
                         File.SetAttributes(irem, FileAttributes.Normal)
                     End If
                     File.Delete(irem)
