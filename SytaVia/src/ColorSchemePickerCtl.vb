@@ -1,7 +1,6 @@
 Imports System.Windows.Forms
 Imports System.ComponentModel
 Imports System.Management
-Imports ClsToolBox
 
 Partial Public Class ColorSchemePickerCtl
     Inherits System.Windows.Forms.UserControl

@@ -4,7 +4,6 @@ Imports System.ServiceProcess
 
 Imports Balloon.NET
 Imports alsarix.CleanUpLibrary
-Imports alsarix.ClsToolBox.Win32
 
 ''' <summary>
 ''' Docked pane with two check lists: all IE cookies on the left and cookies kept out of clean-ups

@@ -46,8 +46,6 @@ Public Class ClsSafariBrowser
     ''' the check because it sets profileDir.
     ''' </summary>
     Protected Sub initializeVars()
-        Dim installDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles),
-                        "Safari\Safari.exe")
         userBrowserDir = Me.locateProfileDir()
 
         If Directory.Exists(profileDir) Then

@@ -39,7 +39,6 @@ Public Class SystemManagementTool
     End Function
 
     Function isPlatform64bit() As Boolean
-        Dim ret As Boolean = False
         Return getOsPlatformBit() = 64
     End Function
 

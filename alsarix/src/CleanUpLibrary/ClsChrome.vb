@@ -4,7 +4,6 @@ Imports System.IO
 
 Imports com.alsarix.toolbox.samToolBox
 
-Imports clsDatabaseManager
 Imports alsarix.CleanUpLibrary
 
 #End Region 'Imports

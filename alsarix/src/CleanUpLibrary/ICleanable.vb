@@ -1,4 +1,3 @@
-Imports alsarix.ConfigLibrary
 Imports System.Windows.Forms
 namespace CleanUpLibrary
 Public Interface ICleanable

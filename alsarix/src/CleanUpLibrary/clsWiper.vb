@@ -390,7 +390,6 @@ Public Class clsFireFoxWiper
     ''' "\Profiles\ab.default". Returns "" when the folder or ini file is missing.
     ''' </summary>
     Public Overridable Function locateProfileDir() As String
-        Dim profileItem As String
         Dim fName As String = userBrowserDir & "\profiles.ini"
         Dim lineIn As String
 
