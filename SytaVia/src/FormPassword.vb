@@ -15,7 +15,7 @@ Partial Public Class FormPassword
     ''' Both buttons set this and only hide the form, so callers read it and the fields afterwards.
     ''' </summary>
     Friend isCanceled As Boolean = False
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButCancel.Click
+    Private Sub ButCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButCancel.Click
         isCanceled = True
         Me.Hide()
     End Sub
@@ -32,7 +32,7 @@ Partial Public Class FormPassword
         End Select
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOK.Click
+    Private Sub ButOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOK.Click
         isCanceled = False
         Me.Hide()
     End Sub

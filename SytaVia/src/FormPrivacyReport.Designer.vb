@@ -42,7 +42,7 @@ Partial Class FormPrivacyReport
     Friend WithEvents SplitterRecDocList As System.Windows.Forms.Splitter
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents rTxtRecDocDescription As System.Windows.Forms.RichTextBox
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents ButDeleteRecent As System.Windows.Forms.Button
     Friend WithEvents PanelCookiesDescription As System.Windows.Forms.Panel
     Friend WithEvents rTxtCookies As System.Windows.Forms.RichTextBox
     Friend WithEvents ButDeleteCookies As System.Windows.Forms.Button
@@ -65,7 +65,7 @@ Partial Class FormPrivacyReport
         Me.TabRecentDocs = New System.Windows.Forms.TabPage
         Me.Panel2 = New System.Windows.Forms.Panel
         Me.rTxtRecDocDescription = New System.Windows.Forms.RichTextBox
-        Me.Button2 = New System.Windows.Forms.Button
+        Me.ButDeleteRecent = New System.Windows.Forms.Button
         Me.SplitterRecDocList = New System.Windows.Forms.Splitter
         Me.PanelRecentDocs = New System.Windows.Forms.Panel
         Me.lblMsgRecDoc = New System.Windows.Forms.Label
@@ -222,7 +222,7 @@ Partial Class FormPrivacyReport
         '
         Me.Panel2.BackColor = System.Drawing.Color.Silver
         Me.Panel2.Controls.Add(Me.rTxtRecDocDescription)
-        Me.Panel2.Controls.Add(Me.Button2)
+        Me.Panel2.Controls.Add(Me.ButDeleteRecent)
         Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel2.Location = New System.Drawing.Point(487, 0)
         Me.Panel2.Name = "Panel2"
@@ -240,15 +240,15 @@ Partial Class FormPrivacyReport
         Me.rTxtRecDocDescription.Text = """Recent Documents"" is the list of documents you've created, edited on your comput" & _
             "er. It shows the link of where the document is actually stored."
         '
-        'Button2
+        'ButDeleteRecent
         '
-        Me.Button2.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.Button2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
-        Me.Button2.Location = New System.Drawing.Point(0, 280)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(193, 32)
-        Me.Button2.TabIndex = 2
-        Me.Button2.Text = "Delete Selection"
+        Me.ButDeleteRecent.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.ButDeleteRecent.ForeColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ButDeleteRecent.Location = New System.Drawing.Point(0, 280)
+        Me.ButDeleteRecent.Name = "ButDeleteRecent"
+        Me.ButDeleteRecent.Size = New System.Drawing.Size(193, 32)
+        Me.ButDeleteRecent.TabIndex = 2
+        Me.ButDeleteRecent.Text = "Delete Selection"
         '
         'SplitterRecDocList
         '

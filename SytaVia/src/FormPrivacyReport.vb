@@ -279,7 +279,7 @@ Public Class FormPrivacyReport
         End Try
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub ButDeleteRecent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButDeleteRecent.Click
 
         deleteSelected(lstRecent)
 

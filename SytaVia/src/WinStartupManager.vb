@@ -516,7 +516,7 @@ Partial Public Class WinStartupManager
         ctlWSMListView.ContextMenu = mnContext
     End Sub
 
-    Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlWSMListView.SelectedIndexChanged
+    Private Sub ctlWSMListView_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlWSMListView.SelectedIndexChanged
         ' For the selected item, try to extract info from .exe if any
 
         Dim appName As String = ""
@@ -545,7 +545,7 @@ Partial Public Class WinStartupManager
         End If
     End Sub
 
-    Private Sub ListView1_HandleDestroyed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ctlWSMListView_HandleDestroyed(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If ctlWSMListView.Items.Count > 0 Then
                 ctlWSMListView.Items.Clear()

@@ -113,7 +113,7 @@ Public Class formSplash
         Me.Close()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOnlineStore.Click
+    Private Sub ButOnlineStore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOnlineStore.Click
         Try
             Dim REG_PATH As String
             Dim productUrl As String
@@ -153,7 +153,7 @@ Public Class formSplash
 
     End Sub
 
-    Private Sub ImageButton2_Click() Handles ImgClose.Click
+    Private Sub ImgClose_Click() Handles ImgClose.Click
         ' Hide the splash screen
         Me.Visible = False
         Me.Hide()
