@@ -310,16 +310,16 @@ Partial Public Class WinStartupManager
 
     ' -------------------------------Get Current Users Registry info---------------------------
     Public Sub getRegistryInfo(ByVal rg As Microsoft.Win32.RegistryKey, ByVal mode As String)
-        Dim Vl() As String
+        Dim valueNames() As String
 
         Try
-            Vl = rg.GetValueNames
+            valueNames = rg.GetValueNames
 
             Dim subItem As String = mode
             Dim vlData As String = ""
             Dim value As String
             Dim str_actionStatus As String = ""
-            For Each value In Vl
+            For Each value In valueNames
                 vlData = rg.GetValue(value, "")
                 ' Empty values are not listed.
                 If vlData <> "" Then

@@ -50,11 +50,11 @@ Public Class ClsTools
 
         Try
             Dim myBuilder As New Text.StringBuilder
-            Dim backwards As Integer
+            Dim dataLength As Integer
             Dim sResult As String = ""
 
-            backwards = Len(sData)
-            For count As Integer = 0 To backwards - 1 Step 2
+            dataLength = Len(sData)
+            For count As Integer = 0 To dataLength - 1 Step 2
 
                 myBuilder.Append(Chr((Val("&H" & sData.Substring(count, 2))) - 1))
 

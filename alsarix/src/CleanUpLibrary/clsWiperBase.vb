@@ -711,15 +711,15 @@ Namespace CleanUpLibrary
                         Try
                             deleteFile(sFile)
 
-                        Catch erur As Exception
+                        Catch deleteError As Exception
                             If sFile.IndexOf("index.dat") < 1 Then
                                 nReturnValue = False
-                                RaiseEvent fileCleanError(sFile, erur.Message)
-                                Me.logError(Me, "File Cleanup Error", "File " & sFile & ": " & erur.Message & " " & Now.ToLongDateString & ", " & Now.ToShortTimeString)
+                                RaiseEvent fileCleanError(sFile, deleteError.Message)
+                                Me.logError(Me, "File Cleanup Error", "File " & sFile & ": " & deleteError.Message & " " & Now.ToLongDateString & ", " & Now.ToShortTimeString)
 
                             Else
                                 logDebug.WriteLine("attempted to delete the index.dat file, so I do not report as failure")
-                                logDebug.WriteLine(erur.ToString)
+                                logDebug.WriteLine(deleteError.ToString)
 
                             End If
 
@@ -863,7 +863,7 @@ Namespace CleanUpLibrary
         End Function
 
         Public Function clearRecentDocumentsList() As Boolean
-            Dim strArrayauxx As String() = getRecentList()
+            Dim recentFiles As String() = getRecentList()
             Dim returValue As Boolean = True
             Dim attribs As Long
 
@@ -871,12 +871,12 @@ Namespace CleanUpLibrary
 
                 ' The first file that fails stops the loop, and the method returns False. A
                 ' Nothing list from getRecentList fails the same way.
-                For Each irem As String In strArrayauxx
-                    attribs = CType(File.GetAttributes(irem), Long)
+                For Each recentFile As String In recentFiles
+                    attribs = CType(File.GetAttributes(recentFile), Long)
                     If (attribs And FileAttributes.ReadOnly) <> 0 Then
-                        File.SetAttributes(irem, FileAttributes.Normal)
+                        File.SetAttributes(recentFile, FileAttributes.Normal)
                     End If
-                    File.Delete(irem)
+                    File.Delete(recentFile)
 
 
                 Next
@@ -890,7 +890,7 @@ Namespace CleanUpLibrary
         End Function
         Public Function getRunHistory() As String()
             Try
-                Dim hasheIt As Int32
+                Dim keptCount As Int32
                 Dim rgKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\RunMRU", False)
                 Dim rgVal As String() = rgKey.GetValueNames()
                 If rgVal.Length > 0 Then
@@ -898,14 +898,14 @@ Namespace CleanUpLibrary
                     ReDim strArray(rgVal.Length - 1)
                     For Each strItem As String In rgVal
                         If Not IsNothing(strItem) Then
-                            If hasheIt < rgVal.Length Then
+                            If keptCount < rgVal.Length Then
                                 Dim strVal As String = rgKey.GetValue(strItem)
                                 ' RunMRU entries end in "\1". Those two characters are cut, so
                                 ' "cmd\1" becomes "cmd". Values without the suffix, such as
                                 ' MRUList, are skipped.
                                 If strVal.EndsWith("\1") Then
-                                    strArray(hasheIt) = Left(strVal, Len(strVal) - 2)
-                                    hasheIt = hasheIt + 1
+                                    strArray(keptCount) = Left(strVal, Len(strVal) - 2)
+                                    keptCount = keptCount + 1
                                 End If
                             End If
                         End If
@@ -915,7 +915,7 @@ Namespace CleanUpLibrary
                     rgKey = Nothing
                     ' The array is trimmed to the entries kept. With none kept this gives an empty
                     ' array, while an absent key or a key with no values gives Nothing.
-                    ReDim Preserve strArray(hasheIt - 1)
+                    ReDim Preserve strArray(keptCount - 1)
 
                     Return strArray
                 End If
@@ -1033,9 +1033,9 @@ Namespace CleanUpLibrary
 
                     End Try
 
-                Catch exnp As Exception
-                    logDebug.WriteLine("in CleanMemoryDumpFile: " & exnp.ToString)
-                    Me.logError(Me, "Clean Memory Dump file failed", exnp.Message)
+                Catch dumpError As Exception
+                    logDebug.WriteLine("in CleanMemoryDumpFile: " & dumpError.ToString)
+                    Me.logError(Me, "Clean Memory Dump file failed", dumpError.Message)
 
                 End Try
             End If
