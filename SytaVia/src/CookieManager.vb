@@ -240,7 +240,6 @@ Public Class CookieManager
         Dim index As Integer
         Dim clb As CheckedListBox
         clb = CType(sender, CheckedListBox)
-        clb = CType(sender, CheckedListBox)
         index = clb.IndexFromPoint(p)
 
         If (index >= 0) Then
@@ -279,7 +278,6 @@ Public Class CookieManager
         Dim p As New Point(e.X, e.Y)
         Dim index As Integer
         Dim clb As CheckedListBox
-        clb = CType(sender, CheckedListBox)
         clb = CType(sender, CheckedListBox)
         index = clb.IndexFromPoint(p)
 

@@ -160,8 +160,7 @@ Public Class FormPrivacyReport
         Try
             chkCookiesList.Items.AddRange(clean.getCookies(False))
             If chkCookiesList.Items.Count > 0 Then
-                Dim msg As String = "Total Number of Cookies Stored on Your Computer: " & Str(chkCookiesList.Items.Count)
-                lblTotalCookies.Text = msg
+                lblTotalCookies.Text = "Total Number of Cookies Stored on Your Computer: " & Str(chkCookiesList.Items.Count)
             Else
                 lblTotalCookies.Text = "No Cookies Was Found on Your Computer."
             End If

@@ -438,9 +438,6 @@ Partial Public Class WinStartupManager
                     ' window; only then is the process killed.
                     If Not (proc.CloseMainWindow) Then
                         proc.Kill()
-                        Try
-                        Catch ex As Exception
-                        End Try
                     End If
 
                 Else

@@ -51,7 +51,6 @@ Public Class ClsTools
         Try
             Dim myBuilder As New Text.StringBuilder
             Dim dataLength As Integer
-            Dim sResult As String = ""
 
             dataLength = Len(sData)
             For count As Integer = 0 To dataLength - 1 Step 2
@@ -59,8 +58,7 @@ Public Class ClsTools
                 myBuilder.Append(Chr((Val("&H" & sData.Substring(count, 2))) - 1))
 
             Next
-            sResult = StrReverse(myBuilder.ToString)
-            Return sResult
+            Return StrReverse(myBuilder.ToString)
         Catch ex As Exception
             Return sData
         End Try
@@ -69,8 +67,7 @@ Public Class ClsTools
 
     Public Sub ApplyAutoStart(ByVal keyName As String, ByVal execPath As String, ByVal productName As String)
         Dim rk As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
-        Dim startUpParams As String = execPath
-        rk.SetValue(productName, startUpParams)
+        rk.SetValue(productName, execPath)
         rk.Close()
         rk = Nothing
     End Sub
@@ -113,8 +110,7 @@ Public Class ClsTools
     ''' <remarks></remarks>
     Public Shared Function MD5hash(ByVal data As Byte()) As Byte()
         Dim md5Provider As MD5CryptoServiceProvider = New MD5CryptoServiceProvider()
-        Dim ret As Byte() = md5Provider.ComputeHash(data)
-        Return ret
+        Return md5Provider.ComputeHash(data)
     End Function
 
     ''' <summary>

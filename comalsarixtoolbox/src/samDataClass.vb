@@ -40,7 +40,6 @@ Public Class samDataClass
 
     Public Sub RunSQLTransaction(ByVal myConnString As String, ByVal sqlStmt As String, Optional ByVal autoCommit As Boolean = True)
         Dim oCMD As SqlCommand
-        Dim outerException As Exception
         If myConnection Is Nothing Then
             myConnection = New SqlConnection(myConnString)
             myConnection.Open()
@@ -73,24 +72,17 @@ Public Class samDataClass
                 oTransaction.Commit()
             End If
         Catch ex As Exception
-            outerException = ex
             'if the command fails, rollback is issued
 
             Try
                 oTransaction.Rollback()
             Catch myexp As SqlException
-                Dim sConn As SqlConnection
-
                 'The error condition is recorded in myexp.Message
                 'If the connection is closed or broken (the system fails) 
                 ' this method causes an exception to be thrown
-                sConn = oTransaction.Connection
             End Try
             ' The caller learns that the statement failed
             Throw
-
-        Finally
-
         End Try
     End Sub
 

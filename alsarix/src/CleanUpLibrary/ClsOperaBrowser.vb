@@ -128,7 +128,7 @@ Namespace CleanUpLibrary
                 Dim s As String, cacheFolder As String
 
                 OperaRegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Opera Software")
-                s = CType(OperaRegKey.GetValue("Last Directory3", ""), String)
+                s = OperaRegKey.GetValue("Last Directory3", "")
                 OperaRegKey.Close()
                 If s <> "" Then
                     Me.OperaInstallDir = s
@@ -218,9 +218,7 @@ Namespace CleanUpLibrary
             Dim cacheDir As String
             Try
                 For Each cacheDir In Me.cacheDir
-                    Dim csize As Long = 0
-                    csize = Me.getDirSize(cacheDir, "*.*")
-                    size = size + csize
+                    size = size + Me.getDirSize(cacheDir, "*.*")
                 Next
             Catch ex As Exception
 
@@ -293,12 +291,8 @@ Namespace CleanUpLibrary
                     ' The length is read now because the file is gone after the wipe or delete.
                     Dim flen = fInfo.Length
                     If Not IsNothing(eraser) Then
-                        Try
-                            eraser.Wipe(fName, False)
-                        Catch ex As Exception
-                            ' A failed wipe is reported as an error by the outer Catch.
-                            Throw
-                        End Try
+                        ' A failed wipe is reported as an error by the Catch below.
+                        eraser.Wipe(fName, False)
 
                     Else
                         File.Delete(fName)

@@ -395,7 +395,7 @@ Public Class clsFireFoxWiper
 
         locateProfileDir = ""
         If Directory.Exists(userBrowserDir) AndAlso File.Exists(fName) Then
-            Dim oReader As StreamReader = New StreamReader(CType(File.OpenRead(fName), Stream))
+            Dim oReader As StreamReader = New StreamReader(File.OpenRead(fName))
 
             ' Peek returns -1 at end of file, which stops the loop.
             Do While oReader.Peek() > 0
@@ -466,7 +466,6 @@ Public Class clsFireFoxWiper
     End Function
 
     Public Function detectBrowser(ByVal id As String) As Boolean
-        Dim found As Boolean = False
         Try
             Dim RegKey As RegistryKey
             Dim idir As String
@@ -491,7 +490,7 @@ Public Class clsFireFoxWiper
         Catch ex As Exception
 
         End Try
-        Return found
+        Return False
     End Function
 
     Public Function getFirefoxProcess() As Process
@@ -626,10 +625,10 @@ Public Class clsFireFoxWiper
                     cookies = New List(Of CookieItemStruct)
                     Do While reader.Read
                         item = Nothing
-                        item.ID = CType(reader.GetValue(0), String)
-                        item.Name = CType(reader.GetValue(1), String)
-                        item.value = CType(reader.GetValue(2), String)
-                        item.Host = CType(reader.GetValue(3), String)
+                        item.ID = reader.GetValue(0)
+                        item.Name = reader.GetValue(1)
+                        item.value = reader.GetValue(2)
+                        item.Host = reader.GetValue(3)
                         cookies.Add(item)
                     Loop
                     reader.Close()

@@ -95,11 +95,7 @@ Namespace CleanUpLibrary
         Public Function DeleteOnReboot(ByVal filename As String) As Boolean
             ' A Nothing target with MOVEFILE_DELAY_UNTIL_REBOOT asks Windows to delete the file at
             ' the next boot rather than move it.
-            Dim fr As Boolean = MoveFileEx(filename, Nothing, Me.MOVEFILE_DELAY_UNTIL_REBOOT)
-            If Not fr Then
-                Return False
-            End If
-            Return True
+            Return MoveFileEx(filename, Nothing, Me.MOVEFILE_DELAY_UNTIL_REBOOT)
         End Function
         ''' <summary>
         ''' A repetitiveErase of -1 keeps the eraser's own repetition count; 0 or more is passed on.
@@ -353,7 +349,7 @@ Namespace CleanUpLibrary
                 ' files of that name in every folder being cleaned.
                 theFile = theFile.Substring(theFile.LastIndexOf("\") + 1)
                 While fileExceptItor.MoveNext()
-                    Dim sitem As String = CType(fileExceptItor.Current, String)
+                    Dim sitem As String = fileExceptItor.Current
 
                     If sitem.IndexOf(theFile) > -1 Then
                         bFound = True
@@ -594,8 +590,7 @@ Namespace CleanUpLibrary
         End Sub
 
         Public Function emptyRecycleBin(ByVal formHandle As IntPtr, ByVal rootPath As String, Optional ByVal confirm As Boolean = False, Optional ByVal progressui As Boolean = False) As Long
-            Dim noResult As Long = 0
-            Dim lResult As Long = noResult
+            Dim lResult As Long = 0
             Try
                 ' SHEmptyRecycleBin flags are 1 for no confirmation, 2 for no progress UI and 4
                 ' for no sound. So 0 asks and shows progress, 2 asks only, 5 shows progress only,
@@ -854,8 +849,7 @@ Namespace CleanUpLibrary
         End Function
         Public Overridable Function getRecentList() As String()
             Try
-                Dim returVal As String() = Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.Recent))
-                Return returVal
+                Return Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.Recent))
 
             Catch exp As Exception
                 Return Nothing
@@ -872,7 +866,7 @@ Namespace CleanUpLibrary
                 ' The first file that fails stops the loop, and the method returns False. A
                 ' Nothing list from getRecentList fails the same way.
                 For Each recentFile As String In recentFiles
-                    attribs = CType(File.GetAttributes(recentFile), Long)
+                    attribs = File.GetAttributes(recentFile)
                     If (attribs And FileAttributes.ReadOnly) <> 0 Then
                         File.SetAttributes(recentFile, FileAttributes.Normal)
                     End If
