@@ -121,7 +121,7 @@ Partial Class formSplash
         Me.ImgClose.Name = "ImgClose"
         Me.ImgClose.NormalImage = CType(resources.GetObject("ImgClose.NormalImage"), System.Drawing.Image)
         Me.ImgClose.Size = New System.Drawing.Size(33, 27)
-        Me.ImgClose.SizeMode = CType(1, VbPowerPack.ImageButtonSizeMode)
+        Me.ImgClose.SizeMode = VbPowerPack.ImageButtonSizeMode.StretchImage
         Me.ImgClose.TabIndex = 3
         Me.ImgClose.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.ToolTip1.SetToolTip(Me.ImgClose, "Click to close this window.")
