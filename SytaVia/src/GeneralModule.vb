@@ -7,36 +7,30 @@ Module GeneralModule
             tmp = tmp.Trim(""""c)
         End If
 
-        Dim x As Integer = Len(tmp)
-        Dim i As Integer
-        Dim pid As Integer
-        i = tmp.LastIndexOf("\")
+        Dim index As Integer
 
-        ' A '/' marks the first switch; cutting at pid-1 also drops the space before it, e.g.
+        ' A '/' marks the first switch; cutting at index-1 also drops the space before it, e.g.
         ' "C:\app.exe /s" becomes "C:\app.exe".
-        pid = tmp.LastIndexOf("/")
+        index = tmp.LastIndexOf("/")
         Try
-            If pid > 1 Then
-                tmp = tmp.Substring(0, pid - 1)
+            If index > 1 Then
+                tmp = tmp.Substring(0, index - 1)
             Else
                 ' Without a switch, keep up to the end of the extension, e.g. "notepad.exe a.txt"
                 ' becomes "notepad.exe".
-                pid = getExtensionIndex(tmp)
-                If pid > 0 Then
-                    tmp = tmp.Substring(0, pid + 4)
+                index = getExtensionIndex(tmp)
+                If index > 0 Then
+                    tmp = tmp.Substring(0, index + 4)
                 End If
             End If
         Catch ex As Exception
 
         End Try
         tmp = tmp.Trim(""""c)
-        Dim tm As String = ""
         ' Only a drive-letter path such as "C:\..." is returned as is; anything else is searched
         ' for.
         If Not (Mid(tmp, 2, 2) = ":\") Then
-
-            tm = getFullfilePath(tmp)
-            Return tm
+            Return getFullfilePath(tmp)
         End If
         Return tmp
     End Function

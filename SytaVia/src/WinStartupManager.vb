@@ -278,7 +278,6 @@ Partial Public Class WinStartupManager
             .Section = "windows"
             Dim curLoad As String = .ReadString("windows", "load", "")
             Dim curRun As String = .ReadString("windows", "run", "")
-            Dim MAPIX As String = .ReadString("Mail", "MAPIXVER", "")
 
             ' Add each entry
             If curLoad <> "" Then
